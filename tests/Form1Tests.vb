@@ -14,6 +14,7 @@ Public Class Form1Tests
     Private Const Header As String = "Organisme Classe libelle Espece Classe_Espece ordre famille Nom nomf noms chn chr commune rouge vigilance invasive patrimoniale acces_securise type_fiche liste_prioritaire non_commune Taxref territoire debut_repro fin_repro nomf_local"
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly paths As New Queue(Of String)
+    ' What the message boxes said, a critical one as "Error: <text>".
     Private ReadOnly messages As New List(Of String)
     Private ReadOnly answered As New List(Of Form)
     Private WithEvents person As New Timer With {.Interval = 20, .Enabled = True}
