@@ -234,13 +234,21 @@ Public Class Form1
                     Territoire = tableauSplit(22)
                     strSplit = Split(tableauSplit(23), "-")
                     ' Field 23 is split on "-" and parts 1 and 2 are each padded to two digits and
-                    ' joined, so "x-3-15" gives "0315". Part 0 is ignored, and the field must
-                    ' contain at least two hyphens or the split array is too short. Field 24 is
-                    ' handled the same way.
-                    debut_repro = Strings.Right("00" & Trim(strSplit(1)), 2) & Strings.Right("00" & Trim(strSplit(2)), 2)
+                    ' joined, so "x-3-15" gives "0315". Part 0 is ignored. A field with fewer than
+                    ' two hyphens, such as an empty one, gives an empty value. Field 24 is handled
+                    ' the same way.
+                    If UBound(strSplit) >= 2 Then
+                        debut_repro = Strings.Right("00" & Trim(strSplit(1)), 2) & Strings.Right("00" & Trim(strSplit(2)), 2)
+                    Else
+                        debut_repro = ""
+                    End If
 
                     strSplit = Split(tableauSplit(24), "-")
-                    fin_repro = Strings.Right("00" & Trim(strSplit(1)), 2) & Strings.Right("00" & Trim(strSplit(2)), 2)
+                    If UBound(strSplit) >= 2 Then
+                        fin_repro = Strings.Right("00" & Trim(strSplit(1)), 2) & Strings.Right("00" & Trim(strSplit(2)), 2)
+                    Else
+                        fin_repro = ""
+                    End If
 
                     Try
                         ' Field 25 may be absent; a line with only 25 fields leaves it empty.
@@ -439,6 +447,7 @@ suiteNewEsp:
             cmdInsert.Dispose()
             cmdUpdate.Dispose()
             tmpReader.Close()
+            bddFromOle.Close()
             ' This resets the bar to its minimum.
             PrgBarre.Value = 1
         End If

@@ -10,6 +10,10 @@ Namespace Global.System.Data.OleDb
             Base.ConnectionString = "FailIfMissing=True;Data Source=" & Mid(ConnectionString, InStr(ConnectionString, "Data Source=") + 12)
             Base.Open()
         End Sub
+
+        Public Sub Close()
+            Base.Close()
+        End Sub
     End Class
 
     Public Class OleDbCommand

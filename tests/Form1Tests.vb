@@ -135,13 +135,14 @@ Public Class Form1Tests
     <Fact>
     Public Sub AddingNewSpecies_WritesEachAbsentSpeciesWithItsRows()
         ChooseBase("INSERT INTO TEEspèces (Classe, Espèce) VALUES ('Oiseaux', 'OLD')")
-        ChooseExport(Line("Oiseaux", "A1", "T1"), Line("Oiseaux", "A1", "T2"), Line("Reptiles", "R1", "T1"), Line("Oiseaux", "OLD", "T1"))
+        ' R2 has no breeding period: both fields are empty.
+        ChooseExport(Line("Oiseaux", "A1", "T1"), Line("Oiseaux", "A1", "T2"), Line("Reptiles", "R1", "T1"), Line("Reptiles", "R2", "T1").Replace("2000-3-15" & vbTab & "2000-7-1", vbTab), Line("Oiseaux", "OLD", "T1"))
         form.btnSynchro.PerformClick()
-        Assert.Equal({"Oiseaux|A1|F|Ordre|Famille|0|NomF|NomS||True|False|False|False||False|False", "Oiseaux|OLD||||||||||||||", "Reptiles|R1|F|Ordre|Famille|0|NomF|NomS||True|False|False|False||False|False"}, Rows("SELECT * FROM TEEspèces ORDER BY 1, 2"))
-        Assert.Equal({"Oiseaux|A1|PERIODE DE REPRODUCTION|Début||0315|", "Oiseaux|A1|PERIODE DE REPRODUCTION|Fin||0701|", "Reptiles|R1|PERIODE DE REPRODUCTION|Début||0315|", "Reptiles|R1|PERIODE DE REPRODUCTION|Fin||0701|"}, Rows("SELECT * FROM TEDesc ORDER BY 1, 2, 4"))
-        Assert.Equal({"Oiseaux|A1|FNAT2000|A1|NomF|NomS|||", "Reptiles|R1|FNAT2000|R1|NomF|NomS|||"}, Rows("SELECT * FROM TESynonymes ORDER BY 1, 2"))
-        Assert.Equal({"Oiseaux|A1|T1", "Oiseaux|A1|T2", "Reptiles|R1|T1"}, Rows("SELECT * FROM TETerritoires ORDER BY 1, 2, 3"))
-        Assert.Equal({"Nbr espèces existantes : 2", "Nbr espèces existantes mises à jour : 0", "Nbr nouvelles espèces lues : 2", "Nbr nouvelles espèces créées : 2"}, messages)
+        Assert.Equal({"Oiseaux|A1|F|Ordre|Famille|0|NomF|NomS||True|False|False|False||False|False", "Oiseaux|OLD||||||||||||||", "Reptiles|R1|F|Ordre|Famille|0|NomF|NomS||True|False|False|False||False|False", "Reptiles|R2|F|Ordre|Famille|0|NomF|NomS||True|False|False|False||False|False"}, Rows("SELECT * FROM TEEspèces ORDER BY 1, 2"))
+        Assert.Equal({"Oiseaux|A1|PERIODE DE REPRODUCTION|Début||0315|", "Oiseaux|A1|PERIODE DE REPRODUCTION|Fin||0701|", "Reptiles|R1|PERIODE DE REPRODUCTION|Début||0315|", "Reptiles|R1|PERIODE DE REPRODUCTION|Fin||0701|", "Reptiles|R2|PERIODE DE REPRODUCTION|Début|||", "Reptiles|R2|PERIODE DE REPRODUCTION|Fin|||"}, Rows("SELECT * FROM TEDesc ORDER BY 1, 2, 4"))
+        Assert.Equal({"Oiseaux|A1|FNAT2000|A1|NomF|NomS|||", "Reptiles|R1|FNAT2000|R1|NomF|NomS|||", "Reptiles|R2|FNAT2000|R2|NomF|NomS|||"}, Rows("SELECT * FROM TESynonymes ORDER BY 1, 2"))
+        Assert.Equal({"Oiseaux|A1|T1", "Oiseaux|A1|T2", "Reptiles|R1|T1", "Reptiles|R2|T1"}, Rows("SELECT * FROM TETerritoires ORDER BY 1, 2, 3"))
+        Assert.Equal({"Nbr espèces existantes : 2", "Nbr espèces existantes mises à jour : 0", "Nbr nouvelles espèces lues : 3", "Nbr nouvelles espèces créées : 3"}, messages)
     End Sub
 
     <Fact>
