@@ -16,7 +16,7 @@ Public Class Form1
     ''' <summary>
     ''' This only records the target base path; the file is opened when the import starts.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindFNat.Click
+    Private Sub btnFindFNat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindFNat.Click
         Using a As New OpenFileDialog
             a.Filter = "(Base ACCESS)|*.mdb|mdb, | *.mdb"
             a.Multiselect = False
@@ -457,7 +457,7 @@ suiteNewEsp:
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInvasive.CheckedChanged
+    Private Sub chkInvasive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInvasive.CheckedChanged
 
     End Sub
 
