@@ -151,14 +151,14 @@ Public Class Form1
         Dim nomFLocal As String = ""
         Dim nbrLignCourante As Integer = 0
         Dim tableauSplit() As String
-        Dim tmpOrdre As Integer
+        Dim i As Integer
         Dim nbrEspMaj As Integer = 0
         Dim nbrEspExist As Integer = 0
         Dim nbrNewLigne As Integer = 0
         Dim nbrMajNewEsp As Integer = 0
-        ' This local array hides the form field of the same name. It starts with one empty slot at
-        ' index 0 and grows by one per new key.
-        Dim myClasse(0) As String
+        ' Keys (class and species code) of the species added in this run. It starts with one empty
+        ' slot at index 0 and grows by one per new key.
+        Dim nouvellesEspeces(0) As String
 
         ' The Jet 4.0 OLE DB provider exists only for 32-bit processes.
         param = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtFNat.Text
@@ -292,8 +292,8 @@ Public Class Form1
                             End Try
                         Else
                             ' Vérifie si le territoire pour cette classe a déjà mise à jour ...
-                            For tmpOrdre = 0 To UBound(myClasse)
-                                If myClasse(tmpOrdre) = nomClasse & cdNomLatin Then
+                            For i = 0 To UBound(nouvellesEspeces)
+                                If nouvellesEspeces(i) = nomClasse & cdNomLatin Then
                                     Try
                                         cmdInsert.CommandText = "INSERT INTO TETerritoires ( Classe, Espèce, Territoire ) "
                                         cmdInsert.CommandText = cmdInsert.CommandText & "values("
@@ -315,17 +315,17 @@ Public Class Form1
                         If optOnlyNew.Checked = True Then
                             nbrMajNewEsp = nbrMajNewEsp + 1
                             ' Ajout de l'espèce
-                            For tmpOrdre = 0 To UBound(myClasse)
+                            For i = 0 To UBound(nouvellesEspeces)
                                 ' The key is class and species code joined with no separator, so
                                 ' "AB" + "C" and "A" + "BC" give the same key.
-                                If myClasse(tmpOrdre) = nomClasse & cdNomLatin Then
+                                If nouvellesEspeces(i) = nomClasse & cdNomLatin Then
                                     ' This only skips recording a key already present. The inserts
                                     ' after the label run in both cases.
                                     GoTo suiteNewEsp
                                 End If
                             Next
-                            ReDim Preserve myClasse(UBound(myClasse) + 1)
-                            myClasse(UBound(myClasse)) = nomClasse & cdNomLatin
+                            ReDim Preserve nouvellesEspeces(UBound(nouvellesEspeces) + 1)
+                            nouvellesEspeces(UBound(nouvellesEspeces)) = nomClasse & cdNomLatin
 suiteNewEsp:
                             ' Only a failure of the TEEspèces insert lands in the outer Catch and
                             ' skips every child row. Each child insert below has its own Try, so
