@@ -123,7 +123,7 @@ Public Class Form1
         Dim param As String
         Dim strText As String
         Dim strSplit() As String
-        Dim nbrClasse As String = ""
+        Dim organisme As String = ""
         Dim nomClasse As String = ""
         Dim nomLatin As String = ""
         Dim cdNomLatin As String = ""
@@ -140,7 +140,7 @@ Public Class Form1
         Dim patrimoniale As String = ""
         Dim accesSecurise As String = ""
         Dim TypeFiche As String = ""
-        Dim Liste_Prioritaie As String = ""
+        Dim Liste_Prioritaire As String = ""
         Dim non_commune As String = ""
         Dim Taxref_CD_NOM As String = ""
         Dim Territoire As String = ""
@@ -209,7 +209,7 @@ Public Class Form1
                     cmdSelect.Connection = bddFromOle
                     rdrFrom = cmdSelect.ExecuteReader
 
-                    nbrClasse = tableauSplit(0)
+                    organisme = tableauSplit(0)
                     nomClasse = tableauSplit(1)
                     libelle = tableauSplit(2)
                     cdNomLatin = tableauSplit(3)
@@ -228,7 +228,7 @@ Public Class Form1
                     patrimoniale = tableauSplit(16)
                     accesSecurise = tableauSplit(17)
                     TypeFiche = tableauSplit(18)
-                    Liste_Prioritaie = tableauSplit(19)
+                    Liste_Prioritaire = tableauSplit(19)
                     non_commune = tableauSplit(20)
                     Taxref_CD_NOM = tableauSplit(21)
                     Territoire = tableauSplit(22)
