@@ -120,7 +120,6 @@ Public Class Form1
         Dim cmdUpdateSynonymes As New System.Data.OleDb.OleDbCommand
         Dim rdrFrom As System.Data.OleDb.OleDbDataReader
         Dim tmpReader As System.IO.StreamReader
-        Dim param As String
         Dim strText As String
         Dim strSplit() As String
         Dim organisme As String = ""
@@ -160,9 +159,6 @@ Public Class Form1
         ' slot at index 0 and grows by one per new key.
         Dim nouvellesEspeces(0) As String
 
-        ' The Jet 4.0 OLE DB provider exists only for 32-bit processes.
-        param = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtFNat.Text
-
         nbrLignCourante = 0
 
         ' With either path empty, the click does nothing.
@@ -185,7 +181,8 @@ Public Class Form1
 
             tmpReader = New System.IO.StreamReader(txtWnat.Text, System.Text.Encoding.UTF8)
 
-            bddFromOle.ConnectionString = param
+            ' The Jet 4.0 OLE DB provider exists only for 32-bit processes.
+            bddFromOle.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtFNat.Text
             bddFromOle.Open()
 
             cmdInsert.CommandType = CommandType.Text
