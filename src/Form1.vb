@@ -445,8 +445,7 @@ suiteNewEsp:
             cmdUpdate.Dispose()
             tmpReader.Close()
             bddFromOle.Close()
-            ' This resets the bar to its minimum.
-            PrgBarre.Value = 1
+            PrgBarre.Value = PrgBarre.Minimum
         End If
     End Sub
 
